@@ -32,6 +32,9 @@ Public Class Form1
         If My.Settings.delta_f = 9 Then
             ComboBox1.Text = "9kHz"
         End If
+        If My.Settings.delta_f = 5 Then
+            ComboBox1.Text = "5kHz"
+        End If
         If My.Settings.delta_f = 1 Then
             ComboBox1.Text = "1kHz"
         End If
@@ -113,7 +116,7 @@ Public Class Form1
         Frequency.Text = Format(Val(Frequency.Text), "##.#####0")
 
         lngBytesWritten = 0
-        If Val(Frequency.Text) * 100 < TrackBar1.Maximum Or Val(Frequency.Text) * 100 > TrackBar1.Minimum Then
+        If Val(Frequency.Text) * 100 < TrackBar1.Maximum And Val(Frequency.Text) * 100 > TrackBar1.Minimum Then
             TrackBar1.Value = Val(Frequency.Text) * 100
         ElseIf Val(Frequency.Text) * 100 >= TrackBar1.Maximum Then
             TrackBar1.Value = TrackBar1.Maximum

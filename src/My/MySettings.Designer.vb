@@ -79,4 +79,14 @@ Namespace My
             End Set
         End Property
     End Class
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+
+        Friend ReadOnly Property Settings() As Global.DDS_34.My.MySettings
+            Get
+                Return Global.DDS_34.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace
