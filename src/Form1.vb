@@ -55,7 +55,7 @@ Public Class Form1
         End If
 
         ' The slider counts in 10 kHz units: 7.05 MHz becomes 705.
-        TrackBar1.Value = f0 * 100
+        TrackBar1.Value = Math.Min(Math.Max(f0 * 100, TrackBar1.Minimum), TrackBar1.Maximum)
         ' The format shows six decimals, a 1 Hz resolution: 7.05 gives "7.050000".
         Frequency.Text = Format(f0, "##.#####0")
 
@@ -75,7 +75,7 @@ Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles write.Click
         Call SetDatas(Val(Frequency.Text)) ' DDS calculations
         Call SetFrequency(Trim(send_freq)) 'DDS fuctions
-        TrackBar1.Value = Val(Frequency.Text) * 100
+        TrackBar1.Value = Math.Min(Math.Max(Val(Frequency.Text) * 100, TrackBar1.Minimum), TrackBar1.Maximum)
         echo.Text = SendText
     End Sub
 

@@ -39,6 +39,12 @@ Public Class FormTests
         Using form = Start(True)
             Assert.Equal("7.050000", form.Frequency.Text)
         End Using
+        ' Saved in the L band, below the H band's slider at the start.
+        DDS_34.My.Settings.f0 = 0.3D
+        Using form = Start(True)
+            Assert.Equal(".300000", form.Frequency.Text)
+            Assert.Equal(50, form.TrackBar1.Value)
+        End Using
     End Sub
 
     <Fact>
@@ -69,6 +75,10 @@ Public Class FormTests
             Assert.Equal("2038 4625 4604", form.echo.Text)
             Assert.Equal(705, form.TrackBar1.Value)
             Assert.Equal(3 * (2 + 16 * 2), lngBytesWritten)
+            form.Frequency.Text = "72"
+            form.write.PerformClick()
+            Assert.Equal(7000, form.TrackBar1.Value)
+            Assert.Equal("2038 68F6 7D70", form.echo.Text)
         End Using
     End Sub
 
