@@ -8,7 +8,6 @@ Module DDS
     Public delta_f As Decimal
     ' The synthesizer's clock in Hz.
     Public MCLK As Integer
-    Public WheelValue As Integer
     ' The band's limits in MHz.
     Public Lower_freq As Decimal
     Public Upper_freq As Decimal

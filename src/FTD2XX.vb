@@ -18,7 +18,6 @@ Module FTD2XX
     Public numDevs As Integer
     Public lngHandle As Long
     Public lngBytesWritten As Integer
-    Public LoggerList As String
     ' The serial number of the board's FT232R.
     Public My_serial As String = "DDS34001"
 

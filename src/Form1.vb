@@ -61,8 +61,7 @@ Public Class Form1
 
         ' Only the status of the last FTDI call before this line is tested here.
         If ftstatus <> 0 Then
-            LoggerList = "Open Failed status=" & ftstatus
-            echo.Text = LoggerList
+            echo.Text = "Open Failed status=" & ftstatus
             write.Enabled = False
             Exit Sub
         Else
@@ -99,11 +98,10 @@ Public Class Form1
     Private Sub Frequency_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Frequency.MouseWheel
         Dim ZOO As Decimal
         ' Only the sign of the wheel delta is used, so each event moves by exactly one step
-        ' whatever its size.
-        WheelValue = e.Delta() 'value 120 or -120
-        If WheelValue > 1 Then
+        ' whatever its size, usually 120 or -120.
+        If e.Delta > 1 Then
             ZOO = delta_f
-        ElseIf WheelValue < -1 Then
+        ElseIf e.Delta < -1 Then
             ZOO = delta_f * -1
         End If
 
