@@ -96,13 +96,13 @@ Public Class Form1
         Exit Sub
     End Sub
     Private Sub Frequency_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Frequency.MouseWheel
-        Dim ZOO As Decimal
+        Dim wheel_step As Decimal
         ' Only the sign of the wheel delta is used, so each event moves by exactly one step
         ' whatever its size, usually 120 or -120.
         If e.Delta > 1 Then
-            ZOO = delta_f
+            wheel_step = delta_f
         ElseIf e.Delta < -1 Then
-            ZOO = delta_f * -1
+            wheel_step = delta_f * -1
         End If
 
         ' The frequency is held between Lower_freq and Upper_freq minus 1 kHz before the step is
@@ -110,7 +110,7 @@ Public Class Form1
         If Val(Frequency.Text) >= Upper_freq Then Frequency.Text = Upper_freq - 0.001
         If Val(Frequency.Text) < Lower_freq Then Frequency.Text = Lower_freq
         ' The step is in kHz and the text is in MHz: a 9 kHz step adds 0.009.
-        Frequency.Text = Val(Frequency.Text) + ZOO / 1000
+        Frequency.Text = Val(Frequency.Text) + wheel_step / 1000
         Frequency.Text = Format(Val(Frequency.Text), "##.#####0")
 
         lngBytesWritten = 0
