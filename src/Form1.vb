@@ -179,9 +179,7 @@ Public Class Form1
     End Sub
 
     Private Sub TrackBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar1.Scroll
-        Dim VAR As Decimal
-        VAR = (TrackBar1.Value) / 100
-        Frequency.Text = Format(VAR, "##.#####0")
+        Frequency.Text = Format(TrackBar1.Value / 100, "##.#####0")
         ' Focus moves input to the slider, and a frame is sent only if it gains focus.
         If (TrackBar1.Focus) Then
             SetDatas(Val(Frequency.Text))
@@ -264,7 +262,7 @@ Public Class Form1
             delta_f = 0.001
         End If
         ' The step is saved at once, and it is saved again when the form closes.
-        My.Settings.delta_f = Val(delta_f)
+        My.Settings.delta_f = delta_f
     End Sub
 
     Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
