@@ -5,7 +5,7 @@
 Module FTD2XX
     Public Declare Function FT_ListDevices Lib "ftd2xx.dll" (ByRef arg1 As Integer, ByVal arg2 As String, ByVal dwFlags As Integer) As Integer
     Public Declare Function FT_Open Lib "ftd2xx.dll" (ByVal intDeviceNumber As Integer, ByRef lngHandle As Long) As Integer
-    Public Declare Function FT_OpenEx Lib "ftd2xx.dll" (ByVal arg1 As String, ByVal arg2 As Integer, ByRef lngHandle As Long) As Integer
+    Public Declare Function FT_OpenEx Lib "ftd2xx.dll" (ByVal arg1 As String, ByVal dwFlags As Integer, ByRef lngHandle As Long) As Integer
     Public Declare Function FT_SetBitMode Lib "ftd2xx.dll" (ByVal lngHandle As Long, ByVal intMask As Byte, ByVal intMode As Byte) As Integer
     Public Declare Function FT_SetBaudRate Lib "ftd2xx.dll" (ByVal lngHandle As Long, ByVal lngBaudRate As Integer) As Integer
     Public Declare Function FT_Write Lib "ftd2xx.dll" (ByVal lngHandle As Long, ByVal lpBuffer As Byte(), ByVal lngBufferSize As Integer, ByRef lngBytesWritten As Integer) As Integer

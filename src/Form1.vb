@@ -93,7 +93,6 @@ Public Class Form1
     End Sub
     Private Sub Form1_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         Frequency.Select()
-        Exit Sub
     End Sub
     Private Sub Frequency_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Frequency.MouseWheel
         Dim wheel_step As Decimal
@@ -138,7 +137,7 @@ Public Class Form1
 
     Private Sub Frequency_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Frequency.TextChanged
         ' The warning appears only when the text contains no digit and no dot at all.
-        If Not System.Text.RegularExpressions.Regex.IsMatch(Frequency.Text, "[0-9.]") Then
+        If Not Regex.IsMatch(Frequency.Text, "[0-9.]") Then
             Beep()
             echo.Text = "error please input 0-9"
         End If
