@@ -71,7 +71,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles write.Click
+    Private Sub write_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles write.Click
         Call SetDatas(Val(Frequency.Text)) ' DDS calculations
         Call SetFrequency(Trim(send_freq)) 'DDS fuctions
         TrackBar1.Value = Math.Min(Math.Max(Val(Frequency.Text) * 100, TrackBar1.Minimum), TrackBar1.Maximum)
